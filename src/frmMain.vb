@@ -530,8 +530,6 @@ Public Class frmMain
             lAvGoodCount = MakeZeroIfNull(lblAvGoodCount.Text)
             lAvBadCount = MakeZeroIfNull(lblAvBadCount.Text)
 
-            lTotalCount = lTotalGoodCount + lTotalBadCount
-
             If MyPing.Success Then
                 If lTotalGoodCount > 0 Then
                     lCurrentAverageTime = (lTotalAvTime / lTotalGoodCount)
@@ -540,6 +538,9 @@ Public Class frmMain
             Else
                 lTotalBadCount += 1
             End If
+
+            ' Summed after the failure is counted, so the total includes the current reply.
+            lTotalCount = lTotalGoodCount + lTotalBadCount
 
             ' Rates are whole percentages because they are assigned to Long. For example, 4 good
             ' out of 5 gives 80.
