@@ -396,8 +396,8 @@ Public Class frmMain
 
     End Function
     ''' <summary>
-    ''' Only the first two Buffer choices map to a size. Any other choice returns 0, which gives an
-    ''' empty payload.
+    ''' Maps each Buffer choice to the size its text names (b = bytes, k = 1024 bytes). With no
+    ''' selection the result is 0, which gives an empty payload.
     ''' </summary>
     Private Function ReturnBufferNumber() As Long
         Dim lRet As Long = 0
@@ -407,6 +407,26 @@ Public Class frmMain
                     lRet = 32
                 Case 1
                     lRet = 64
+                Case 2
+                    lRet = 128
+                Case 3
+                    lRet = 256
+                Case 4
+                    lRet = 512
+                Case 5
+                    lRet = 1024
+                Case 6
+                    lRet = 2048
+                Case 7
+                    lRet = 4096
+                Case 8
+                    lRet = 8 * 1024
+                Case 9
+                    lRet = 16 * 1024
+                Case 10
+                    lRet = 32 * 1024
+                Case 11
+                    lRet = 64 * 1024
             End Select
         Catch ex As Exception
             WriteToErrorLog(msModuleName, "ReturnBufferNumber", ex.Message, Erl())
