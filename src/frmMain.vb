@@ -742,16 +742,18 @@ Public Class frmMain
     ''' </summary>
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Try
-            Dim sAddresses As String = GetSetting(My.Application.Info.AssemblyName, "Settings", "Addresses", "") & ","
+            Dim sAddresses As String = GetSetting(My.Application.Info.AssemblyName, "Settings", "Addresses", "")
             If cboAddress.Text.Trim <> "" Then
                 Dim sCurrentAddresses() As String = GetSetting(My.Application.Info.AssemblyName, "Settings", "Addresses", "").Split(",")
+                Dim bExists As Boolean = False
                 For Each MyAddress As String In sCurrentAddresses
                     If MyAddress.Trim.ToLower = cboAddress.Text.Trim.ToLower Then
-                        'do nothing
-                    Else
-                        sAddresses = sAddresses & cboAddress.Text & ","
+                        bExists = True
                     End If
                 Next
+                If Not bExists Then
+                    sAddresses = sAddresses & cboAddress.Text & ","
+                End If
             End If
             SaveSetting(My.Application.Info.AssemblyName, "Settings", "Addresses", sAddresses)
             LoadCombo()

@@ -138,11 +138,15 @@ Public Class FormTests
         Dim sOld As String = GetSetting(sApp, "Settings", "Addresses", "")
         Try
             Using form As frmMain = ShownForm()
-                form.cboAddress.Text = "127.0.0.1"
+                form.cboAddress.Text = "localhost"
                 form.cmdSave.PerformClick()
                 form.cboAddress.Text = "127.0.0.1"
                 form.cmdSave.PerformClick()
-                Assert.Contains("127.0.0.1", GetSetting(sApp, "Settings", "Addresses", ""))
+                Dim sSaved As String = GetSetting(sApp, "Settings", "Addresses", "")
+                form.cboAddress.Text = "127.0.0.1"
+                form.cmdSave.PerformClick()
+                Assert.Equal(sSaved, GetSetting(sApp, "Settings", "Addresses", ""))
+                Assert.Equal(1, sSaved.Split(","c).Count(Function(s) s = "127.0.0.1"))
                 Assert.Equal(1, form.cboAddress.Items.Cast(Of Object).Count(Function(o) o.ToString() = "127.0.0.1"))
             End Using
         Finally
