@@ -169,6 +169,7 @@ Public Class frmMain
 
         'Send the data to the specified IP address
         Dim reply = pinger.Send(hostname, lTimeOut, buffer)
+        pinger.Dispose()
         If reply Is Nothing Then
             sStatus = ""
             MyPing.Status = "Error"
