@@ -26,8 +26,8 @@ Public Class frmMain
     ''' </summary>
     Private Enum ListCol
         ReturnAddress = 0
-        AvergadeTime = 1
-        LasStatus = 2
+        AverageTime = 1
+        LastStatus = 2
         Count = 3
         DateStamp = 4
         TimeLapse = 5
