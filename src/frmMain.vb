@@ -21,8 +21,7 @@ Public Class frmMain
     Private lTotalAvTime As Long = 0
 
     ''' <summary>
-    ''' Indexes follow the column order set in the designer. The literal SubItems numbers used below
-    ''' follow the same order.
+    ''' Indexes follow the column order set in the designer.
     ''' </summary>
     Private Enum ListCol
         ReturnAddress = 0
@@ -211,9 +210,8 @@ Public Class frmMain
             If lstGoodList.Items.Count = 0 Then
                 bAddNew = True
             Else
-                ' Column 2 is the status. Only the last row is compared, so statuses that
-                ' alternate give one row each.
-                sLastStatus = lstGoodList.Items(lstGoodList.Items.Count - 1).SubItems(2).Text
+                ' Only the last row is compared, so statuses that alternate give one row each.
+                sLastStatus = lstGoodList.Items(lstGoodList.Items.Count - 1).SubItems(ListCol.LastStatus).Text
                 If sLastStatus = MyPing.Status Then
                     bIncrementor = True
                 Else
@@ -231,21 +229,21 @@ Public Class frmMain
                 LastItem.SubItems.Add("")
             Else
                 LastItem = lstGoodList.Items(lstGoodList.Items.Count - 1)
-                Dim lCount As Integer = CInt(MakeZeroIfNull(LastItem.SubItems(3).Text))
+                Dim lCount As Integer = CInt(MakeZeroIfNull(LastItem.SubItems(ListCol.Count).Text))
                 lCount += 1
-                LastItem.SubItems(3).Text = lCount
+                LastItem.SubItems(ListCol.Count).Text = lCount
 
                 'Need to average the Time
-                Dim dAvTime As Double = MakeZeroIfNull(LastItem.SubItems(1).Text)
+                Dim dAvTime As Double = MakeZeroIfNull(LastItem.SubItems(ListCol.AverageTime).Text)
                 dAvTime += MakeZeroIfNull(MyPing.RoundTripTime)
                 ' Each new reply carries half the weight. For example, 10 then 20 gives 15, and a
                 ' further 31 gives 23.
                 dAvTime = dAvTime / 2
-                LastItem.SubItems(1).Text = FormatNumber(dAvTime, 0)
-                Dim dtStart As Date = LastItem.SubItems(4).Text
+                LastItem.SubItems(ListCol.AverageTime).Text = FormatNumber(dAvTime, 0)
+                Dim dtStart As Date = LastItem.SubItems(ListCol.DateStamp).Text
                 ' Shows hours, minutes and seconds. For example, 3725 s gives "1 h, 2 m, 5 s".
                 ' Days fold into hours.
-                LastItem.SubItems(5).Text = SecondsToText(DateDiff(DateInterval.Second, dtStart, Now), UpToUnit.Hours)
+                LastItem.SubItems(ListCol.TimeLapse).Text = SecondsToText(DateDiff(DateInterval.Second, dtStart, Now), UpToUnit.Hours)
 
                 bSomethingAdded = True
             End If
@@ -262,7 +260,7 @@ Public Class frmMain
                         ' With Only Log Errors checked, rows whose status is exactly "Success" are
                         ' left out.
                         If chkOnlyLogError.Checked Then
-                            If MyRows.SubItems(2).Text = "Success" Then
+                            If MyRows.SubItems(ListCol.LastStatus).Text = "Success" Then
                                 'do not log
                             Else
                                 bLog = True
@@ -275,7 +273,7 @@ Public Class frmMain
                         If bLog Then
                             ' SecondsToText output contains ", ", so its commas become underscores
                             ' to keep seven CSV columns. The address text is written as typed.
-                            sBuild = sBuild & IIf(cboAddress.Text.Trim = "", "No_Address", cboAddress.Text) & "," & MyRows.SubItems(0).Text & "," & MyRows.SubItems(1).Text & "," & MyRows.SubItems(2).Text & "," & MyRows.SubItems(3).Text & "," & MyRows.SubItems(4).Text & "," & MyRows.SubItems(5).Text.Replace(",", "_") & vbCrLf
+                            sBuild = sBuild & IIf(cboAddress.Text.Trim = "", "No_Address", cboAddress.Text) & "," & MyRows.SubItems(ListCol.ReturnAddress).Text & "," & MyRows.SubItems(ListCol.AverageTime).Text & "," & MyRows.SubItems(ListCol.LastStatus).Text & "," & MyRows.SubItems(ListCol.Count).Text & "," & MyRows.SubItems(ListCol.DateStamp).Text & "," & MyRows.SubItems(ListCol.TimeLapse).Text.Replace(",", "_") & vbCrLf
                         End If
 
                     Next
@@ -311,18 +309,18 @@ Public Class frmMain
                         bAddNew = True
                     Else
                         LastItem = lstGoodList.Items(lstGoodList.Items.Count - 1)
-                        If LastItem.SubItems(2).Text = MyPing.Status Then
-                            Dim lCount As Integer = CInt(MakeZeroIfNull(LastItem.SubItems(3).Text))
+                        If LastItem.SubItems(ListCol.LastStatus).Text = MyPing.Status Then
+                            Dim lCount As Integer = CInt(MakeZeroIfNull(LastItem.SubItems(ListCol.Count).Text))
                             lCount += 1
-                            LastItem.SubItems(3).Text = lCount
+                            LastItem.SubItems(ListCol.Count).Text = lCount
 
                             'Need to average the Time
-                            Dim dAvTime As Double = MakeZeroIfNull(LastItem.SubItems(1).Text)
+                            Dim dAvTime As Double = MakeZeroIfNull(LastItem.SubItems(ListCol.AverageTime).Text)
                             dAvTime += MakeZeroIfNull(MyPing.RoundTripTime)
                             dAvTime = dAvTime / 2
-                            LastItem.SubItems(1).Text = FormatNumber(dAvTime, 0)
-                            Dim dtStart As Date = LastItem.SubItems(4).Text
-                            LastItem.SubItems(5).Text = SecondsToText(DateDiff(DateInterval.Second, dtStart, Now), UpToUnit.Hours)
+                            LastItem.SubItems(ListCol.AverageTime).Text = FormatNumber(dAvTime, 0)
+                            Dim dtStart As Date = LastItem.SubItems(ListCol.DateStamp).Text
+                            LastItem.SubItems(ListCol.TimeLapse).Text = SecondsToText(DateDiff(DateInterval.Second, dtStart, Now), UpToUnit.Hours)
                             bSomethingAdded = True
                         Else
                             bAddNew = True
@@ -351,7 +349,7 @@ Public Class frmMain
                     For Each MyRows As ListViewItem In lstGoodList.Items
                         Dim bLog As Boolean = False
                         If chkOnlyLogError.Checked Then
-                            If MyRows.SubItems(2).Text = "Success" Then
+                            If MyRows.SubItems(ListCol.LastStatus).Text = "Success" Then
                                 'do not log
                             Else
                                 bLog = True
@@ -360,7 +358,7 @@ Public Class frmMain
                             bLog = True
                         End If
                         If bLog Then
-                            sBuild = sBuild & IIf(cboAddress.Text.Trim = "", "No_Address", cboAddress.Text) & "," & MyRows.SubItems(0).Text & "," & MyRows.SubItems(1).Text & "," & MyRows.SubItems(2).Text & "," & MyRows.SubItems(3).Text & "," & MyRows.SubItems(4).Text & "," & MyRows.SubItems(5).Text.Replace(",", "_") & vbCrLf
+                            sBuild = sBuild & IIf(cboAddress.Text.Trim = "", "No_Address", cboAddress.Text) & "," & MyRows.SubItems(ListCol.ReturnAddress).Text & "," & MyRows.SubItems(ListCol.AverageTime).Text & "," & MyRows.SubItems(ListCol.LastStatus).Text & "," & MyRows.SubItems(ListCol.Count).Text & "," & MyRows.SubItems(ListCol.DateStamp).Text & "," & MyRows.SubItems(ListCol.TimeLapse).Text.Replace(",", "_") & vbCrLf
                         End If
 
                     Next
@@ -492,13 +490,13 @@ Public Class frmMain
             Dim lAvBadCount As Long = 0
 
             For Each MyRows As ListViewItem In lstGoodList.Items
-                If MyRows.SubItems(2).Text.ToUpper = "SUCCESS" Then
+                If MyRows.SubItems(ListCol.LastStatus).Text.ToUpper = "SUCCESS" Then
                     iCount = iCount + 1
-                    lTotalAvTime = lTotalAvTime + MakeZeroIfNull(MyRows.SubItems(3).Text.ToUpper)
-                    lAvTime = lAvTime + MakeZeroIfNull(MyRows.SubItems(1).Text.ToUpper)
+                    lTotalAvTime = lTotalAvTime + MakeZeroIfNull(MyRows.SubItems(ListCol.Count).Text.ToUpper)
+                    lAvTime = lAvTime + MakeZeroIfNull(MyRows.SubItems(ListCol.AverageTime).Text.ToUpper)
                 Else
-                    lTotalBadCount = lTotalBadCount + MakeZeroIfNull(MyRows.SubItems(3).Text.ToUpper)
-                    iBadCount += MakeZeroIfNull(MyRows.SubItems(3).Text.ToUpper)
+                    lTotalBadCount = lTotalBadCount + MakeZeroIfNull(MyRows.SubItems(ListCol.Count).Text.ToUpper)
+                    iBadCount += MakeZeroIfNull(MyRows.SubItems(ListCol.Count).Text.ToUpper)
                 End If
 
             Next
@@ -598,17 +596,17 @@ Public Class frmMain
             Dim bAddNew As Boolean = False
             If lstGoodList.Items.Count > 0 Then
                 LastItem = lstGoodList.Items(lstGoodList.Items.Count - 1)
-                If LastItem.SubItems(2).Text = lblStatus.Text Then
-                    Dim lCount As Integer = MakeZeroIfNull(LastItem.SubItems(3).Text)
+                If LastItem.SubItems(ListCol.LastStatus).Text = lblStatus.Text Then
+                    Dim lCount As Integer = MakeZeroIfNull(LastItem.SubItems(ListCol.Count).Text)
                     lCount += 1
-                    LastItem.SubItems(3).Text = lCount
+                    LastItem.SubItems(ListCol.Count).Text = lCount
 
                     'Need to average the Time
-                    Dim dAvTime As Double = MakeZeroIfNull(LastItem.SubItems(1).Text)
+                    Dim dAvTime As Double = MakeZeroIfNull(LastItem.SubItems(ListCol.AverageTime).Text)
                     dAvTime += MakeZeroIfNull(lblRoundTrip.Text)
                     dAvTime = dAvTime / 2
-                    LastItem.SubItems(1).Text = FormatNumber(dAvTime, 0)
-                    LastItem.SubItems(4).Text = Format(Now(), "yyyy-MM-dd HH:mm:ss")
+                    LastItem.SubItems(ListCol.AverageTime).Text = FormatNumber(dAvTime, 0)
+                    LastItem.SubItems(ListCol.DateStamp).Text = Format(Now(), "yyyy-MM-dd HH:mm:ss")
                 Else
                     bAddNew = True
                 End If
@@ -630,7 +628,7 @@ Public Class frmMain
                     If lstGoodList.Items.Count > 1 Then
                         LastItem = lstGoodList.Items(lstGoodList.Items.Count - 1).Clone
                     End If
-                    Dim sBuild As String = IIf(cboAddress.Text.Trim = "", "No_Address", cboAddress.Text) & vbTab & LastItem.SubItems(0).Text & vbTab & LastItem.SubItems(1).Text & vbTab & LastItem.SubItems(2).Text & vbTab & LastItem.SubItems(3).Text & vbTab & LastItem.SubItems(4).Text & vbCrLf
+                    Dim sBuild As String = IIf(cboAddress.Text.Trim = "", "No_Address", cboAddress.Text) & vbTab & LastItem.SubItems(ListCol.ReturnAddress).Text & vbTab & LastItem.SubItems(ListCol.AverageTime).Text & vbTab & LastItem.SubItems(ListCol.LastStatus).Text & vbTab & LastItem.SubItems(ListCol.Count).Text & vbTab & LastItem.SubItems(ListCol.DateStamp).Text & vbCrLf
                     WriteToLog(sName & "_Log.txt", sBuild, lstGoodList.Items.Count = 1, True)
                 End If
             End If
