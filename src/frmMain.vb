@@ -301,7 +301,6 @@ Public Class frmMain
             Dim bSomethingAdded As Boolean = False
             Dim LastItem As ListViewItem = New ListViewItem()
 
-            bIncrementor = bIncrementor
             If bIncrementor Then
                 'Add to list to increment
                 If lstGoodList.Items.Count > 0 Then
@@ -691,11 +690,6 @@ Public Class frmMain
     Public Function MakeZeroIfNull(ByVal oValue As Object, Optional ByVal ValueIfNull As Object = "") As Double
         Dim dRet As Double = 0
         Try
-            If oValue Is Nothing Then
-                'do nothing
-            Else
-                oValue = oValue
-            End If
             If IsNumeric(oValue) Then
                 dRet = oValue
             Else
