@@ -28,9 +28,8 @@ Module modError
             Debug.Print(theContents)
 
             'Write to log
-            Dim FILE_NAME As String = gsErrorLogFile
             Dim objWriter As System.IO.StreamWriter
-            Dim objFile As New FileInfo(FILE_NAME)
+            Dim objFile As New FileInfo(gsErrorLogFile)
 
             If objFile.Exists = True Then
                 objWriter = File.AppendText(gsErrorLogFile)   'open existing file
@@ -67,9 +66,8 @@ Module modError
             theContents = theContents & sText
 
             'Write to log
-            Dim FILE_NAME As String = sLogFile
             Dim objWriter As System.IO.StreamWriter
-            Dim objFile As New FileInfo(FILE_NAME)
+            Dim objFile As New FileInfo(sLogFile)
 
             If objFile.Exists = True Then
                 If bReplace = True Then
